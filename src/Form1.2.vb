@@ -467,5 +467,11 @@ Partial Public Class Form1
 
     Private Delegate Sub DelegateSub()
     Private Delegate Sub UpdateReceivedData()
+    Private TCP_client As Net.Sockets.Socket
+    Private receivedData(127) As Byte
+    Private connectenable As New DelegateSub(AddressOf connect_enable)
+    Private disconnectenable As New DelegateSub(AddressOf disconnect_enable)
+    Private DoUpdate As New UpdateReceivedData(AddressOf Do_Update)
+    Private UpdateTextboxes As New UpdateReceivedData(AddressOf Update_Textboxes)
 
 End Class
