@@ -214,7 +214,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub bt_disconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub bt_disconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_disconnect.Click
         Me.Invoke(disconnectenable)
         closeconnections()
     End Sub
