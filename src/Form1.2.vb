@@ -210,7 +210,7 @@ Partial Public Class Form1
             TCP_client.BeginReceive(receivedData, 0, 128, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_readdata), TCP_client)
         Catch ex As Exception
             closeconnections()
-            sb_status.Text = "Error while connecting!"
+            Me.Invoke(New DelegateSub(Sub() sb_status.Text = "Error while connecting!"))
         End Try
     End Sub
 
@@ -228,7 +228,7 @@ Partial Public Class Form1
             TCP_client.Shutdown(Net.Sockets.SocketShutdown.Both)
             TCP_client.Close()
         Catch ex As Exception
-            sb_status.Text = "Not able to disconnect"
+            Me.Invoke(New DelegateSub(Sub() sb_status.Text = "Not able to disconnect"))
         End Try
         ' The buttons are reset even if Shutdown or Close failed.
         Me.Invoke(disconnectenable)
@@ -242,11 +242,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub disconnect_enable()
-        ' bt_send stays enabled in both states. Whether it is connected is judged only by
-        ' bt_connect and bt_disconnect.
         bt_connect.Enabled = True
         bt_disconnect.Enabled = False
-        bt_send.Enabled = True
+        bt_send.Enabled = False
         sb_status.Text = "No Connection"
     End Sub
 
@@ -257,23 +255,23 @@ Partial Public Class Form1
             Dim numberofbytes As Integer
             Try
                 numberofbytes = TCP_client.EndReceive(ab)
-                ' The next receive is queued right after EndReceive, so the read loop keeps
-                ' running. It reuses the same receivedData buffer, which must hold at least 128
-                ' bytes.
+                ' Senden is the mode flag: 0 lets each received packet refresh the display, and 1
+                ' stops the refresh so values typed into the textboxes stay in place while the
+                ' setting buttons send them.
+                If Senden = 0 Then
+                    ' This callback runs on a thread-pool thread, so controls are touched only
+                    ' through Invoke. Invoke runs DoUpdate and then UpdateTextboxes on the UI
+                    ' thread, in that order, and waits for each.
+                    Me.Invoke(DoUpdate)
+                    Me.Invoke(UpdateTextboxes)
+                End If
+                ' The next receive is queued only after the display update, as it reuses the same
+                ' receivedData buffer, which must hold at least 128 bytes. This keeps the read
+                ' loop running.
                 TCP_client.BeginReceive(receivedData, 0, 128, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_readdata), TCP_client)
             Catch ex As Exception
                 numberofbytes = 0
             End Try
-            ' Senden is the mode flag: 0 lets each received packet refresh the display, and 1
-            ' stops the refresh so values typed into the textboxes stay in place while the setting
-            ' buttons send them.
-            If Senden = 0 Then
-                ' This callback runs on a thread-pool thread, so controls are touched only through
-                ' Invoke. Invoke runs DoUpdate and then UpdateTextboxes on the UI thread, in that
-                ' order, and waits for each.
-                Me.Invoke(DoUpdate)
-                Me.Invoke(UpdateTextboxes)
-            End If
             ' EndReceive returns 0 when the controller closes its side. A failed EndReceive is
             ' treated the same way, so both end the connection.
             If numberofbytes = 0 Then
@@ -358,7 +356,11 @@ Partial Public Class Form1
     Private Sub ResetGas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         If Senden = 1 Then
             ' "R" is sent on its own, with no value and no CR.
-            TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("R"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+            Try
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("R"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+            Catch ex As Exception
+                closeconnections()
+            End Try
         End If
     End Sub
 
@@ -394,9 +396,13 @@ Partial Public Class Form1
     Private Sub PumpeAUS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If Senden = 1 Then
             TextBox19.Text = TextBox19.Text.Replace(",", ".")
-            TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("Q"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-            TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox19.Text), 0, TextBox19.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-            TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+            Try
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("Q"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox19.Text), 0, TextBox19.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+            Catch ex As Exception
+                closeconnections()
+            End Try
         End If
     End Sub
 
@@ -442,6 +448,7 @@ Partial Public Class Form1
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox8.Text), 0, TextBox8.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
+                closeconnections()
             End Try
         End If
     End Sub
@@ -455,6 +462,7 @@ Partial Public Class Form1
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox10.Text), 0, TextBox10.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
+                closeconnections()
             End Try
         End If
     End Sub

@@ -148,6 +148,7 @@ Partial Class Form1
         '
         'bt_send
         '
+        Me.bt_send.Enabled = False
         Me.bt_send.Location = New System.Drawing.Point(10, 20)
         Me.bt_send.Name = "bt_send"
         Me.bt_send.Size = New System.Drawing.Size(80, 23)

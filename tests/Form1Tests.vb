@@ -221,6 +221,9 @@ Public Class Form1Tests
         Dim erwartet As String = "J1234.56" & vbCr & "K1" & vbCr & "T1" & vbCr & "X2" & vbCr & "P30.5" & vbCr &
             "Q22" & vbCr & "S-2" & vbCr & "I7:5:3" & vbCr & "H15.12.26" & vbCr
         Assert.Equal(erwartet, Empfangen(erwartet.Length))
+        form.bt_disconnect.PerformClick()
+        form.Button8.PerformClick()
+        Assert.Equal("No Connection", form.sb_status.Text)
     End Sub
 
     <Fact>
@@ -230,6 +233,10 @@ Public Class Form1Tests
         form.Button10.PerformClick()
         form.bt_empfang.PerformClick()
         Assert.Equal("ORN", Empfangen(3))
+        form.bt_send.PerformClick()
+        form.bt_disconnect.PerformClick()
+        form.Button10.PerformClick()
+        Assert.Equal("No Connection", form.sb_status.Text)
     End Sub
 
     <Fact>
