@@ -314,7 +314,7 @@ Partial Public Class Form1
                 ' ASCII.GetBytes gives one byte per character (non-ASCII characters become "?"),
                 ' so the text length equals the byte count.
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox2.Text), 0, TextBox2.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -331,7 +331,7 @@ Partial Public Class Form1
                 ' CStr of a Byte 0 or 1 is one digit, so a count of 1 covers it. With no "A" or
                 ' "B" selected, X keeps its default 0 and "0" is sent.
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(CStr(X)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -346,7 +346,7 @@ Partial Public Class Form1
             Try
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("T"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(CStr(X)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -373,7 +373,7 @@ Partial Public Class Form1
             Try
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("X"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(X), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -386,7 +386,7 @@ Partial Public Class Form1
             Try
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("P"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox20.Text), 0, TextBox20.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13) + Chr(10)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCrLf), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -399,7 +399,7 @@ Partial Public Class Form1
             Try
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("Q"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox19.Text), 0, TextBox19.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -411,7 +411,7 @@ Partial Public Class Form1
             Try
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("S"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox11.Text), 0, TextBox11.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -446,7 +446,7 @@ Partial Public Class Form1
                 ' packet only while Senden = 0. In send mode, a time the user typed stays until
                 ' the button is clicked.
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox8.Text), 0, TextBox8.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
@@ -460,7 +460,7 @@ Partial Public Class Form1
                 ' Same as the time: the date typed into TextBox10 is sent as shown, for example
                 ' "5.3.2024", with no leading zeros added.
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(TextBox10.Text), 0, TextBox10.Text.Length, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
-                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(Chr(13)), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
+                TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(vbCr), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
             Catch ex As Exception
                 closeconnections()
             End Try
