@@ -367,9 +367,9 @@ Partial Public Class Form1
     Private Sub Pumpenbetrieb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If Senden = 1 Then
             Dim X As String
-            If ComboBox2.Text = "AUS" Then X = CStr(0)
-            If ComboBox2.Text = "EIN" Then X = CStr(1)
-            If ComboBox2.Text = "AUTO" Then X = CStr(2)
+            If ComboBox2.Text = "AUS" Then X = "0"
+            If ComboBox2.Text = "EIN" Then X = "1"
+            If ComboBox2.Text = "AUTO" Then X = "2"
             Try
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes("X"), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
                 TCP_client.BeginSend(System.Text.Encoding.ASCII.GetBytes(X), 0, 1, Net.Sockets.SocketFlags.None, New AsyncCallback(AddressOf callback_senddata), TCP_client)
