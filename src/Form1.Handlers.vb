@@ -29,13 +29,13 @@ Partial Public Class Form1
             If ComboBox3.Text = "AUTO" Then TextBox15.Text = "Fehler3" 'Fehlerbehandlung
         End If
         ' Here 0 is Monday, unlike .NET DayOfWeek, where 0 is Sunday.
-        If _tag = 0 Then TextBox32.Text = "Montag,"
-        If _tag = 1 Then TextBox32.Text = "Dienstag,"
-        If _tag = 2 Then TextBox32.Text = "Mittwoch,"
-        If _tag = 3 Then TextBox32.Text = "Donnerstag,"
-        If _tag = 4 Then TextBox32.Text = "Freitag,"
-        If _tag = 5 Then TextBox32.Text = "Samstag,"
-        If _tag = 6 Then TextBox32.Text = "Sonntag,"
+        If _weekday = 0 Then TextBox32.Text = "Montag,"
+        If _weekday = 1 Then TextBox32.Text = "Dienstag,"
+        If _weekday = 2 Then TextBox32.Text = "Mittwoch,"
+        If _weekday = 3 Then TextBox32.Text = "Donnerstag,"
+        If _weekday = 4 Then TextBox32.Text = "Freitag,"
+        If _weekday = 5 Then TextBox32.Text = "Samstag,"
+        If _weekday = 6 Then TextBox32.Text = "Sonntag,"
         ' The status codes are not in display order: 3 is Auto-EIN and 2 is Auto-AUS.
         ' Pumpenbetrieb_Click sends 0, 1 and 2 for AUS, EIN and AUTO.
         If Fb_Pumpe_Status = 1.0 Then TextBox14.Text = "Dauer-EIN" 'Fb Pumpe EIN

@@ -50,7 +50,7 @@ Partial Public Class Form1
     Private Property _year As Byte
     Private Property _month As Byte
     Private Property _day As Byte
-    Private Property _tag As Byte
+    Private Property _weekday As Byte
     Private Property Fbvor As Single 'Register 366 & 367  -  31023
     Private Property Temp_out As Single
     Private Property T_off As Single
@@ -82,7 +82,7 @@ Partial Public Class Form1
         _year = BitConverter.ToSingle(receivedData, 12)
         _month = BitConverter.ToSingle(receivedData, 16)
         _day = BitConverter.ToSingle(receivedData, 20)
-        _tag = BitConverter.ToSingle(receivedData, 24) '== 28
+        _weekday = BitConverter.ToSingle(receivedData, 24) '== 28
 
         ' From offset 28 on, the values stay Single and keep their fractional part.
         Temp_out = BitConverter.ToSingle(receivedData, 28)

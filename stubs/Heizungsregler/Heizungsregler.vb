@@ -8,7 +8,7 @@ Imports System.Net.Sockets
 
 Module Heizungsregler
     ' In the order and at the offsets that Do_Update reads them.
-    Private ReadOnly Namen As String() = {"_sec", "_min", "_hour", "_year", "_month", "_day", "_tag",
+    Private ReadOnly Namen As String() = {"_sec", "_min", "_hour", "_year", "_month", "_day", "_weekday",
         "Temp_out", "T_off", "Tvist", "Trück", "HeizKurve", "Vist", "Vsoll", "Daten", "Pein", "Paus",
         "Twoz", "Tauß", "Gas0", "Gas1", "Gas2", "Gas3", "Gas4", "Gas5", "Gas6", "Gas_1", "Heizung",
         "Regelung", "Fb_Pumpe_Status", "Tvsoll", "Fbvor"}
